@@ -442,7 +442,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Butzw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 
+    Private Sub Butzw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butzh.Click
         '选择字体.
         FD1.Font = fh : FD1.ShowColor = True
         Dim sub0 As System.Windows.Forms.DialogResult
@@ -479,4 +479,46 @@ Partial Public Class Form1
     End Sub
 
 
+    Private Sub Radex_CheckedChanged(sender As Object, e As EventArgs) Handles Radex.CheckedChanged
+        Butexfh.Enabled = Radex.Checked : Labexpl.Enabled = Radex.Checked : Label10.Enabled = Radex.Checked
+        Comyy.Enabled = Radex.Checked : Butexop.Enabled = Radex.Checked
+    End Sub
+
+    Private Sub Radac_CheckedChanged(sender As Object, e As EventArgs) Handles Radac.CheckedChanged
+        If Radac.Checked Then chtable(sqlch)
+    End Sub
+
+    Private Sub Butexfh_Click(sender As Object, e As EventArgs) Handles Butexfh.Click
+        OpenFileDialog1.Filter = "excelfiles (*.xls;*.xlsx)|*.xls;*.xlsx|All files (*.*)|*.*"
+        OpenFileDialog1.FileName = ""
+        If OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
+        xlsName = OpenFileDialog1.FileName
+        xlApp = New Microsoft.Office.Interop.Excel.Application
+        xlBook = xlApp.Workbooks.Open(xlsName)
+        Labexpl.Text = xlsName
+        Comyy.Items.Clear()
+        For i As Integer = 1 To xlBook.Worksheets.Count
+            Comyy.Items.Add(xlBook.Worksheets(i).Name)
+        Next
+        Comyy.SelectedIndex = 0
+    End Sub
+
+    Private Sub Butexop_Click(sender As Object, e As EventArgs) Handles Butexop.Click
+        If Comyy.SelectedIndex < 0 Then Exit Sub
+        xlSheet = xlBook.Worksheets(Comyy.SelectedIndex + 1)
+        ' 第一行作列名
+        Dim v As Object = xlSheet.UsedRange.Value, dt As New DataTable, i As Integer, j As Integer
+        For j = 1 To UBound(v, 2)
+            dt.Columns.Add(v(1, j) & "")
+        Next
+        For i = 2 To UBound(v, 1)
+            Dim ro As DataRow = dt.NewRow
+            For j = 1 To UBound(v, 2)
+                ro(j - 1) = v(i, j) & ""
+            Next
+            dt.Rows.Add(ro)
+        Next
+        Grid2.SetDataBinding(dt)
+        For j = 1 To Grid2.Cols - 1 : Grid2.Column(j).Width = 80 : Next
+    End Sub
 End Class
