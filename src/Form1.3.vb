@@ -56,7 +56,7 @@ Partial Public Class Form1
         tgzw.Clear()
         If thckz IsNot Nothing Then
             For j = thckz.GetLowerBound(0) To thckz.GetUpperBound(0)
-                tgzw.Add(j)
+                tgzw.Add(CInt(thckz(j)))
             Next
         End If
         ' Any other code leaves tzhleft as it was set for the previous venue. The same holds for
@@ -785,9 +785,9 @@ Partial Public Class Form1
                     qrsj(1) = cw
                     qrsj(2) = pdh
 
-                    ' The in-row position is worked out as if every earlier row had this row's
-                    ' seat count. For example, seat 47 in row 3 of 20-seat rows gives 7.
-                    qrsj(3) = Val(qzdm - pdxzw1(pdh, 1) * (pdh - 1))
+                    ' The in-row position is the seat number less the seats of the earlier rows
+                    ' (sr). For example, seat 47 in row 3 after rows of 20 seats gives 7.
+                    qrsj(3) = Val(qzdm - sr)
 
                     qrsj(4) = fm.Name
                     qrsj(5) = fm.Size

@@ -155,6 +155,7 @@ Partial Public Class Form1
         Next
         ' Cols = i2 + 3 reaches index i2 + 2, one past column i2 + 1 where a seat numbered i2
         ' lands. That leaves room for the aisle column InsertCol adds.
+        Grid4.Rows = 1
         Grid4.Rows = ch + 5 : Grid4.Cols = i2 + 3
         ' Redraw stays off during the bulk edits and is switched back on before export.
         Grid4.AutoRedraw = False
@@ -165,7 +166,7 @@ Partial Public Class Form1
                 si1 = ro(i).Item(2)
                 si2 = ro(i).Item(3)
                 If Radileft.Checked = False Then '从右起算  
-                    si2 = i1 - ro(i).Item(3) + 1            '行列开始
+                    si2 = hccc(si1, 1) - ro(i).Item(3) + 1            '行列开始
                 End If
                 j = si1 + 2 : j1 = si1 + 2 : k = si2 + 1
                 si1b = si1 + 2
@@ -504,8 +505,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Butexop_Click(sender As Object, e As EventArgs) Handles Butexop.Click
-        If Comyy.SelectedIndex < 0 Then Exit Sub
-        xlSheet = xlBook.Worksheets(Comyy.SelectedIndex + 1)
+        If Not Comyy.Items.Contains(Comyy.Text) Then Exit Sub
+        xlSheet = xlBook.Worksheets(Comyy.Text)
         ' 第一行作列名
         Dim v As Object = xlSheet.UsedRange.Value, dt As New DataTable, i As Integer, j As Integer
         For j = 1 To UBound(v, 2)

@@ -38,10 +38,12 @@ Public Class ExcelDataTests
     End Sub
 
     <Fact>
-    Public Sub Cancelled_file_dialog_changes_nothing()
+    Public Sub Open_without_file_and_cancelled_dialog_change_nothing()
         Using f = Ui.Start()
             Dim p As String = Xls()
             f.Radex.Checked = True
+            f.Butexop.PerformClick()
+            Assert.Equal("姓名", f.Grid2.Cell(0, 2).Text)
             Ui.Modal(Sub() f.Butexfh.PerformClick(), p)
             Ui.Modal(Sub() f.Butexfh.PerformClick(), "cancel")
             Assert.Equal(p, f.Labexpl.Text)

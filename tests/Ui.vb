@@ -7,13 +7,30 @@ Public Module Ui
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "pristine.mdb"), db)
     End Sub
 
-    Public Function Start() As seating.Form1
+    ' A fresh database with the given rows (constant SQL), then the main window.
+    Public Function Start(ParamArray seed() As String) As seating.Form1
         Fresh()
+        For Each sql As String In seed
+            seating.ClassDB.ExecuteNonQuery(sql)
+        Next
         Dim f As New seating.Form1
         f.Show()
         Application.DoEvents()
         Return f
     End Function
+
+    ' Calls a control's protected On... method, as the user's mouse or key would.
+    Public Sub Raise(c As Control, name As String, e As EventArgs)
+        c.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+    End Sub
+
+    ' A left click on cell (r, c) of a grid.
+    Public Sub Click(g As FlexCell.Grid, r As Integer, c As Integer)
+        Dim x As Integer = 1, y As Integer = 1
+        For i As Integer = 0 To c - 1 : x += g.Column(i).Width : Next
+        For i As Integer = 0 To r - 1 : y += g.Row(i).Height : Next
+        Raise(g, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+    End Sub
 
     ' Runs the action; each modal dialog that opens meanwhile gets the next answer ("ok", "yes", "no",
     ' "cancel", or text typed into its text box and accepted). Returns the text each dialog showed.
@@ -64,7 +81,7 @@ Public Module Ui
 
     Private Sub Reply(f As Form, answer As String)
         Dim r As DialogResult
-        If [Enum].TryParse(answer, True, r) Then
+        If Not IsNumeric(answer) AndAlso [Enum].TryParse(answer, True, r) Then
             For Each c As Control In All(f)
                 Dim b = TryCast(c, Button)
                 If b IsNot Nothing AndAlso b.DialogResult = r Then b.PerformClick() : Return

@@ -40,8 +40,9 @@ Namespace Microsoft.Office.Interop.Excel
                 Return l.Count
             End Get
         End Property
-        Default Public ReadOnly Property Item(i As Integer) As Worksheet
+        Default Public ReadOnly Property Item(i As Object) As Worksheet
             Get
+                If TypeOf i Is String Then Return l.Find(Function(w) w.Name = i)
                 Return l(i - 1)
             End Get
         End Property

@@ -139,7 +139,9 @@ Namespace FlexCell
             End Set
         End Property
         Public Sub Merge()
-            g.merges.Add(New Rectangle(c1, r1, c2 - c1 + 1, r2 - r1 + 1)) : g.redraw()
+            Dim m As New Rectangle(c1, r1, c2 - c1 + 1, r2 - r1 + 1)
+            g.merges.RemoveAll(Function(x) x.IntersectsWith(m))
+            g.merges.Add(m) : g.redraw()
         End Sub
         ' Each cell keeps the sides it has a line on; the edges given pick them from the range.
         Public WriteOnly Property Borders(e As EdgeEnum) As LineStyleEnum
@@ -180,6 +182,7 @@ Namespace FlexCell
         Public Event ComboDropDown(Sender As Object, e As ComboDropDownEventArgs)
         Public Event EnterRow(Sender As Object, e As EnterRowEventArgs)
         Public Event LeaveCell(Sender As Object, e As LeaveCellEventArgs)
+        Public Event Load As EventHandler
 
         Protected Overrides Sub OnCreateControl()
             MyBase.OnCreateControl()
@@ -200,7 +203,6 @@ Namespace FlexCell
         Public Property DisplayFocusRect As Boolean = True
         Public Property AllowUserResizing As ResizeEnum = ResizeEnum.resizeBoth
         Public Property DisplayClientBorder As Boolean = True
-        Public Event Load As EventHandler
 
         Friend rws As New List(Of Row)
         Private cls As New List(Of Column)

@@ -1,0 +1,64 @@
+Public Class ChartTests
+
+    Private ReadOnly seed() As String = {
+        "INSERT INTO cxtable (会议名,姓名,座数) VALUES ('例会','甲,乙,丙,丁','1,2,1,3')",
+        "INSERT INTO hctable (会场名,排数,座数,空座,座序,入座,类型) VALUES ('大厅','1,2,3','6,6,6','2','A','A','0')",
+        "INSERT INTO hctable (会场名,排数,座数,空座,座序,入座,类型) VALUES ('小厅','1,2','5,7','2,8','B','B','0')",
+        "INSERT INTO hctable (会场名,排数,座数,空座,座序,入座,类型) VALUES ('台上','1','5','2,4','A','A','1')"}
+
+    ' Arranges the seating with the Excel copy, closes the preview, and returns the copy's rows as text.
+    Private Function Arrange(f As seating.Form1) As String()
+        Dim xls As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xls")
+        Ui.Modal(Sub() f.Button2.PerformClick(), "ok", xls)
+        Dim rows As New List(Of String)
+        Using s As New FileStream(xls, FileMode.Open)
+            Dim sh = New NPOI.HSSF.UserModel.HSSFWorkbook(s).GetSheetAt(0)
+            For r As Integer = 0 To sh.LastRowNum
+                Dim row = sh.GetRow(r)
+                rows.Add(If(row Is Nothing, "", String.Join(",", Enumerable.Range(0, Math.Max(0, CInt(row.LastCellNum))).Select(Function(c) If(row.GetCell(c) Is Nothing, "", row.GetCell(c).ToString())))).TrimEnd(","c))
+            Next
+        End Using
+        Return rows.ToArray()
+    End Function
+
+    <Fact>
+    Public Sub Arranged_seats_follow_the_list_venue_and_order_and_the_Excel_copy_shows_them()
+        Using f = Ui.Start(seed)
+            f.Comcx.SelectedIndex = 0
+            f.Comhc.SelectedIndex = 0
+            f.Chexcel.Checked = True
+            ' Seats numbered from the left, seat 2 blocked, 乙 and 丁 taking 2 and 3 seats, an aisle after seat 3.
+            Dim rows = Arrange(f)
+            Assert.Equal({",XX市（县）XX会议", ",办公室", ",1座,2座,3座,,4座,5座,6座", "1排,丁,,甲,,乙,乙,丙", "2排,,,丁,,丁", "3排"}, rows.Take(6))
+            ' Rows of 5 and 7 seats numbered from the right, seats 2 and 8 blocked: each row in its own columns,
+            ' and nothing left of the first copy.
+            f.Comhc.SelectedIndex = 1
+            rows = Arrange(f)
+            Assert.Equal({"1排,乙,乙,甲,,,丙", "2排,,丁,丁,丁", ""}, rows.Skip(3).Take(3))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Presidium_shows_its_count_and_keeps_its_blocked_seats()
+        Using f = Ui.Start(seed)
+            f.Chezxt.Checked = True
+            f.Comcx1.SelectedIndex = 0
+            f.Comhc1.SelectedIndex = 0
+            Assert.Equal("4人", f.Labrs.Text)
+            Assert.Equal("1/5", f.Labtsum.Text)
+            Dim blocked = CType(GetType(seating.Form1).GetField("tgzw", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ArrayList)
+            Assert.Equal({2, 4}, blocked.Cast(Of Integer))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Arranging_is_refused_without_attendees_or_venue()
+        Using f = Ui.Start(seed)
+            Assert.Contains("没有添加出席人员！", Ui.Modal(Sub() f.Button2.PerformClick())(0))
+            f.Comcx.SelectedIndex = 0
+            f.Radihcn.Checked = True
+            Assert.Contains("没有设置会场！", Ui.Modal(Sub() f.Button2.PerformClick())(0))
+        End Using
+    End Sub
+
+End Class
