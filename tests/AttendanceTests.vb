@@ -81,6 +81,21 @@ Public Class AttendanceTests
     End Sub
 
     <Fact>
+    Public Sub Entries_move_up_and_down_with_their_seat_counts()
+        Using f = Open()
+            f.Checx1.Items(2) = "3"
+            f.Checx.SelectedIndex = 2
+            f.ToolStripMenuItem1.PerformClick()
+            Assert.Equal({"甲", "丙", "乙"}, Names(f))
+            Assert.Equal({"1", "3", "1"}, Seats(f))
+            f.ToolStripMenuItem2.PerformClick()
+            f.ToolStripMenuItem2.PerformClick()
+            Assert.Equal({"甲", "乙", "丙"}, Names(f))
+            Assert.Equal(2, f.Checx.SelectedIndex)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Move_to_takes_a_position_in_range_only()
         Using f = Open()
             f.Checx.SelectedIndex = 2

@@ -39,8 +39,13 @@ Public Class ChartTests
     End Sub
 
     <Fact>
-    Public Sub Presidium_shows_its_count_and_keeps_its_blocked_seats()
+    Public Sub Presidium_controls_follow_the_venue_type_and_show_its_count_and_blocked_seats()
         Using f = Ui.Start(seed)
+            f.Comhclx.SelectedIndex = 1
+            Assert.False(f.Chezxt.Visible OrElse f.Comcx1.Visible OrElse f.Comhc1.Visible)
+            f.Comhclx.SelectedIndex = 0
+            Assert.True(f.Chezxt.Visible AndAlso f.Comcx1.Visible AndAlso f.Comhc1.Visible)
+            Assert.False(f.Comcx1.Enabled)
             f.Chezxt.Checked = True
             f.Comcx1.SelectedIndex = 0
             f.Comhc1.SelectedIndex = 0
@@ -48,6 +53,15 @@ Public Class ChartTests
             Assert.Equal("1/5", f.Labtsum.Text)
             Dim blocked = CType(GetType(seating.Form1).GetField("tgzw", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ArrayList)
             Assert.Equal({2, 4}, blocked.Cast(Of Integer))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Page_setup_opens_for_the_chart()
+        Using f = Ui.Start()
+            Dim seen = Ui.Modal(Sub() f.Button4.PerformClick(), "cancel")
+            Assert.Single(seen)
+            Assert.Same(f.PrintDocument1, f.PageSetupDialog1.Document)
         End Using
     End Sub
 

@@ -22,6 +22,20 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub Adding_people_shows_the_unregistered_notice_and_adds_nobody()
+        Using f = Ui.Start(people)
+            Dim seen = Ui.Modal(Sub()
+                                    f.Butadd.PerformClick()
+                                    f.menadd.PerformClick()
+                                    f.Menuall.PerformClick()
+                                End Sub)
+            Assert.All(seen, Sub(s) Assert.Contains("软件还没注册", s))
+            Assert.Equal(3, seen.Count)
+            Assert.Equal(3, seating.ClassDB.GetScalars("select count(*) from chtable"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub People_edited_pasted_and_deleted_are_saved_for_the_next_start()
         Using f = Ui.Start(people)
             Click(f.Grid2, 1, 5)

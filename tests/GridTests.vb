@@ -19,6 +19,9 @@ Public Class GridTests
             Assert.Equal({"1", "10", "2", "5"}, {f.Grid3.Cell(1, 1).Text, f.Grid3.Cell(1, 2).Text, f.Grid3.Cell(2, 1).Text, f.Grid3.Cell(2, 2).Text})
             Assert.Equal("会场座位 共15", f.GroupBox4.Text)
             Assert.Equal(15, f.Chegzw.Items.Count)
+            f.Chegzw.SetItemChecked(3, True)
+            f.Chekzw.Checked = True
+            Assert.Empty(f.Chegzw.CheckedItems)
             Assert.Equal(3, f.Grid3.Rows)
             Click(f.Grid3, 2, 1)
             Assert.Equal(4, f.Grid3.Rows)
