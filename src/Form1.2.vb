@@ -197,6 +197,7 @@ Partial Public Class Form1
             End If
             Exit While
         End While
+        reader.Close()
         big = rex.Split(",")
         big1 = rex1.Split(",")
         For ent As Integer = big.GetLowerBound(0) To big.GetUpperBound(0)
@@ -204,7 +205,6 @@ Partial Public Class Form1
             Me.Checx.Items.Add(big(ent), True)
             Me.Checx1.Items.Add(big1(ent), True)
         Next
-        reader.Close()
         itecont()
 
     End Sub
@@ -231,6 +231,7 @@ Partial Public Class Form1
             End If
             Exit While
         End While
+        reader.Close()
         tcxsum = 0
         big = rex.Split(",")
         big1 = rex1.Split(",")
@@ -240,7 +241,6 @@ Partial Public Class Form1
             tcx.Add(big(ent))
             tcx1.Add(big1(ent))
         Next
-        reader.Close()
         tcxsum = tcx.Count
     End Sub
 
@@ -292,12 +292,14 @@ Partial Public Class Form1
         ' Row numbers are offered from 1 to 80 and seat counts from 1 to 50.
         If e.Col = 1 Then
             Dim ent As Integer
+            Me.Grid3.ComboBox(1).Items.Clear()
             For ent = 1 To 80
                 Me.Grid3.ComboBox(1).Items.Add(ent)
             Next
         End If
         If e.Col = 2 Then
             Dim ent As Integer
+            Me.Grid3.ComboBox(2).Items.Clear()
             For ent = 1 To 50
                 Me.Grid3.ComboBox(2).Items.Add(ent)
             Next

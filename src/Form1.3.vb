@@ -60,14 +60,14 @@ Partial Public Class Form1
             Next
         End If
         ' Any other code leaves tzhleft as it was set for the previous venue. The same holds for
-        ' trz1, trz3 and tlx.
+        ' tlx. Each seating order sets both trz1 and trz3.
         If rpx = "A" Then tzhleft = True
         If rpx = "B" Then tzhleft = False
         If rpx = "C" Then tzhleft = True
         If rpx = "D" Then tzhleft = False
-        If rrz = "A" Then trz1 = True
-        If rrz = "B" Then trz1 = False
-        If rrz = "C" Then trz3 = True
+        If rrz = "A" Then trz1 = True : trz3 = False
+        If rrz = "B" Then trz1 = False : trz3 = False
+        If rrz = "C" Then trz3 = True : trz1 = False
         If rlx = "0" Or rlx = "" Then tlx = True
 
     End Sub
@@ -374,11 +374,11 @@ Partial Public Class Form1
             dpt1 = False
         End If
 
-        ' Every filled grid row must carry its own grid index as its row number. Otherwise the
-        ' page ends here with only what was already drawn.
+        ' Every filled grid row must carry its own grid index as its row number, with no blank row
+        ' before it. Otherwise the page ends here with only what was already drawn.
         For pdh = 1 To Grid3.Rows - 1
             If Grid3.Cell(pdh, 1).Text <> "" And Grid3.Cell(pdh, 2).Text <> "" Then
-                If pdh <> Grid3.Cell(pdh, 1).Text Then
+                If pdh <> Grid3.Cell(pdh, 1).Text Or pdh <> pdczs + 1 Then
                     MsgBox("会场排号不连续，请重新设置！")
                     Exit Sub
                 End If
@@ -388,11 +388,12 @@ Partial Public Class Form1
         ReDim pdxzw1(0 To pdczs, 0 To 1)
         ReDim hccc(0 To pdczs, 0 To 1)
 
-        ' xdws is only ever cleared here. Any row whose seat text differs from row 1, including a
-        ' blank one, turns the aisle off.
+        ' Any filled row whose seat text differs from row 1 turns the aisle off; blank rows are
+        ' passed over.
+        xdws = True
         zdws1 = Grid3.Cell(1, 2).Text
         For i = 1 To Grid3.Rows - 1
-            If zdws1 <> Grid3.Cell(i, 2).Text Then
+            If Grid3.Cell(i, 2).Text <> "" AndAlso zdws1 <> Grid3.Cell(i, 2).Text Then
                 xdws = False
                 Exit For
             End If
@@ -421,10 +422,11 @@ Partial Public Class Form1
         End If
 
         ' When the first chart was drawn, this chart starts three box heights below that chart's
-        ' lowest row (tky).
+        ' lowest row (tky). Built upward, its row 1 goes that far below so its last row is there.
         If tgcz Then
             ytgd = tky + 3 * h
             ykeq = tky + 3 * h
+            If Not dpt1 Then ytgd = ytgd + (pdczs - 1) * (h + jg) : ykeq = ytgd
         Else
             If dpt1 Then
                 ytgd = ykeq
@@ -762,7 +764,7 @@ Partial Public Class Form1
                         fm = New Font(fm0.Name, fm0.Size - 1)
                         sfcw = e.Graphics.MeasureString(cw, fm, w, stringFormat4)
                         If sfcw.Height > h Then
-                            fm = New Font(fm0.Name, fm.Size - 1)
+                            fm.Dispose() : fm = New Font(fm0.Name, fm0.Size - 2)
                             sfcw = e.Graphics.MeasureString(cw, fm, w, stringFormat4)
                         End If
                     End If
@@ -822,6 +824,8 @@ Partial Public Class Form1
                     ctg = yhbz
                 End If
 
+                stringFormat4.Dispose()
+                If fm IsNot fm0 Then fm.Dispose()
                 fm = fm0
 
             Next

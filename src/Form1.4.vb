@@ -15,6 +15,9 @@ Partial Public Class Form1
             xlsName = SaveFileDialog1.FileName
         End If
 
+        ' Excel processes already running belong to the user and are left alone below.
+        Dim xlold As New List(Of Integer)
+        For Each p As Process In Process.GetProcessesByName("EXCEL") : xlold.Add(p.Id) : Next
         xlApp = New Microsoft.Office.Interop.Excel.Application
         xlBook = xlApp.Workbooks.Add
         xlSheet = xlBook.Worksheets(1) '第一个sheet
@@ -114,9 +117,10 @@ Partial Public Class Form1
             xlBook.Close()
             xlApp.Quit()
             For Each BG In Process.GetProcesses
-                If BG.ProcessName = "EXCEL" Then BG.Kill() '管理用   
+                If BG.ProcessName = "EXCEL" And Not xlold.Contains(BG.Id) Then BG.Kill() '管理用   
             Next BG
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -460,16 +464,16 @@ Partial Public Class Form1
         ' admrset runs first so the boxes and labels below show the restored values.
         admrset()
         Texh.Text = h : Texw.Text = w
-        Labxx1.Text = "[" & fm.Name.ToString & "] [" & fm.Size.ToString & "] [" & FD1.Color.Name & "]"
+        Labxx1.Text = "[" & fm.Name.ToString & "] [" & fm.Size.ToString & "] [" & b.Color.Name & "]"
         Labxx1.Font = fm : Labxx1.ForeColor = b.Color
-        Labxx2.Text = "[" & fhx.Name.ToString & "] [" & fhx.Size.ToString & "] [" & FD1.Color.Name & "]"
+        Labxx2.Text = "[" & fhx.Name.ToString & "] [" & fhx.Size.ToString & "] [" & b1.Color.Name & "]"
         Labxx2.Font = fhx : Labxx2.ForeColor = b1.Color
-        Labxx3.Text = "[" & fh.Name.ToString & "] [" & fh.Size.ToString & "] [" & FD1.Color.Name & "]"
+        Labxx3.Text = "[" & fh.Name.ToString & "] [" & fh.Size.ToString & "] [" & b2.Color.Name & "]"
         Labxx3.Font = fh : Labxx3.ForeColor = b2.Color
 
-        Labtxx.Text = "[" & fbti.Name.ToString & " ] [" & fbti.Size.ToString & "] [" & FD1.Color.Name & "]"
+        Labtxx.Text = "[" & fbti.Name.ToString & " ] [" & fbti.Size.ToString & "] [" & bbti.Color.Name & "]"
         Labtxx.Font = fbti : Labtxx.ForeColor = bbti.Color
-        Labtxx1.Text = "[" & fbti1.Name.ToString & " ] [" & fbti1.Size.ToString & "] [" & FD1.Color.Name & "]"
+        Labtxx1.Text = "[" & fbti1.Name.ToString & " ] [" & fbti1.Size.ToString & "] [" & bbti1.Color.Name & "]"
         Labtxx1.Font = fbti1 : Labtxx1.ForeColor = bbti1.Color
 
         Texju1.Text = bth

@@ -127,7 +127,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Butdel_Click(sender As Object, e As EventArgs) Handles Butdel.Click
-        ' Row 0 of Grid2 is the header, so grid row r maps to list index r - 1.
+        ' Row 0 of Grid2 is the header, so grid row r maps to list index r - 1. With no data row
+        ' the header stays active and there is nothing to delete.
+        If Grid2.ActiveCell.Row < 1 Then Exit Sub
         Grid2.ListManager.RemoveAt(Grid2.ActiveCell.Row - 1)
     End Sub
 
@@ -152,6 +154,7 @@ Partial Public Class Form1
         While rea.Read()
             If rea(0).ToString <> "" Then Comvul.Items.Add(rea(0).ToString)
         End While
+        rea.Close()
     End Sub
     Private Sub chtable(ByVal s As String)
         Dim dta As DataTable
@@ -177,6 +180,7 @@ Partial Public Class Form1
             End With
             If Comyy.Items.Count > 0 Then Comyy.SelectedIndex = 0
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 

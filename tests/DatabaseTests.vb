@@ -6,10 +6,20 @@ Public Class DatabaseTests
         Return Enumerable.Range(1, g.Rows - 1).Select(Function(r) g.Cell(r, 2).Text).ToArray()
     End Function
 
+    ' Handles this process holds open on the database file; a connection left open keeps one.
+    Private Function OpenDb() As Integer
+        Dim p = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("find", "/proc/" & Diagnostics.Process.GetCurrentProcess().Id & "/fd -lname *seating.mdb") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Return p.StandardOutput.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+    End Function
+
     <Fact>
     Public Sub People_are_filtered_by_field_and_value()
         Using f = Ui.Start(people)
+            ' Connections already dropped let go of their handles first.
+            GC.Collect() : GC.WaitForPendingFinalizers()
+            Dim held As Integer = OpenDb()
             f.Comxm.SelectedIndex = 5
+            Assert.Equal(held, OpenDb())
             Assert.Equal({"3", "5"}, f.Comvul.Items.Cast(Of String).OrderBy(Function(s) s).ToArray())
             f.Comvul.SelectedItem = "3"
             Assert.Equal({"李四", "王五"}, Names(f.Grid2))
@@ -37,6 +47,11 @@ Public Class DatabaseTests
 
     <Fact>
     Public Sub People_edited_pasted_and_deleted_are_saved_for_the_next_start()
+        Using f = Ui.Start()
+            ' An empty table has nothing to delete.
+            f.Butdel.PerformClick()
+            Assert.Equal(1, f.Grid2.Rows)
+        End Using
         Using f = Ui.Start(people)
             Click(f.Grid2, 1, 5)
             Clipboard.SetText("主任")
