@@ -7,8 +7,8 @@ Public Class ChartTests
         "INSERT INTO hctable (会场名,排数,座数,空座,座序,入座,类型) VALUES ('台上','1','5','2,4','A','A','1')",
         "INSERT INTO hctable (会场名,排数,座数,空座,座序,入座,类型) VALUES ('台中','1','3','G','A','C','1')"}
 
-    ' The chart's first page as the preview draws it, as pixels, with the page's size in pixels and in hundredths of an inch.
-    Private Function Page(f As seating.Form1, Optional ByRef height As Integer = 0, Optional ByRef width As Integer = 0) As Integer()
+    ' The chart's first page as the preview draws it, as pixels row by row, and its width in pixels.
+    Private Function Page(f As seating.Form1, Optional ByRef width As Integer = 0) As Integer()
         Dim pc As New Printing.PreviewPrintController
         f.PrintDocument1.PrintController = pc
         f.PrintDocument1.Print()
@@ -17,15 +17,15 @@ Public Class ChartTests
         Dim a(p.Width * p.Height - 1) As Integer
         Runtime.InteropServices.Marshal.Copy(d.Scan0, a, 0, a.Length)
         p.UnlockBits(d)
-        height = p.Height : width = p.Width
+        width = p.Width
         Return a
     End Function
 
     ' The lowest drawn row of a page, in hundredths of an inch.
     Private Function Bottom(f As seating.Form1) As Double
-        Dim height, width As Integer
-        Dim a = Page(f, height, width)
-        Return (Array.FindLastIndex(a, Function(v) v <> a(0)) \ width) * f.PrintDocument1.DefaultPageSettings.PaperSize.Height / height
+        Dim width As Integer
+        Dim a = Page(f, width)
+        Return (Array.FindLastIndex(a, Function(v) v <> a(0)) \ width) * f.PrintDocument1.DefaultPageSettings.PaperSize.Height / (a.Length \ width)
     End Function
 
     ' Arranges the seating with the Excel copy, closes the preview, and returns the copy's rows as text.
