@@ -447,7 +447,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Butzw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butzh.Click
+    Private Sub Butzh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butzh.Click
         '选择字体.
         FD1.Font = fh : FD1.ShowColor = True
         Dim sub0 As System.Windows.Forms.DialogResult

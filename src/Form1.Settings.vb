@@ -20,14 +20,16 @@ Partial Public Class Form1
         bth = Val(Texju1.Text) : bt1h = Val(Texju2.Text) : bttozs = Val(Texju3.Text)
     End Sub
 
-    Sub ieuruew()
+    ' Fills Comxm with the filter fields, as adcx and adhc fill Comcx and Comhc.
+    Sub adxm()
         Comxm.Items.Clear()
         Comxm.Items.AddRange(New Object() {"全部", "姓名", "单位", "级别", "职务", "级别号"})
         ' Index 0 loads the whole table into Grid2 through Comxm_SelectedIndexChanged (chtable(sqlch)).
         Comxm.SelectedIndex = 0
     End Sub
 
-    Sub duejjue()
+    ' Shows the title (Labtnr) and subtitle (Labt1nr) as the chart prints them.
+    Sub adbt()
         Labtnr.Text = Texhym.Text
         Labtnr.Font = fbti : Labtnr.ForeColor = bbti.Color
         Labt1nr.Text = Texfbt.Text
@@ -42,7 +44,7 @@ Partial Public Class Form1
         f = FD1.Font : br = New SolidBrush(FD1.Color)
         lab.Text = "[" & f.Name.ToString & " ] [" & f.Size.ToString & "] [" & FD1.Color.Name & "]"
         lab.Font = f : lab.ForeColor = FD1.Color
-        duejjue()
+        adbt()
     End Sub
 
     Private Sub Butbt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butbt.Click
@@ -55,18 +57,18 @@ Partial Public Class Form1
 
     Private Sub Butmr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butmr.Click
         adset()
-        duejjue()
+        adbt()
     End Sub
 
     Private Sub Chebt1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Chebt1.CheckedChanged, Chebt2.CheckedChanged, Chetime.CheckedChanged
         Butbt.Enabled = Chebt1.Checked : Labtxx.Enabled = Chebt1.Checked
         Butbt1.Enabled = Chebt2.Checked : Labtxx1.Enabled = Chebt2.Checked
-        duejjue()
+        adbt()
     End Sub
 
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         readsz()
-        duejjue()
+        adbt()
     End Sub
 
     Private Sub Butzwok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butzwok.Click

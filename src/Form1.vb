@@ -76,7 +76,7 @@ Partial Public Class Form1
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Any exception ends the rest of this setup without a message, including adding the exdata
-        ' columns. duejjue runs either way.
+        ' columns. adbt runs either way.
         Try
             If Comyy.Items.Count > 0 Then Comyy.SelectedIndex = 0
             Radxm.Checked = True
@@ -106,7 +106,7 @@ Partial Public Class Form1
             Labrs.Text = ""
             Labtsum.Text = ""
             adset()
-            ieuruew()
+            adxm()
             readsz()
             With exdata
                 .Columns.Add("xh", GetType(Integer))
@@ -118,7 +118,7 @@ Partial Public Class Form1
             End With
         Catch ex As Exception
         End Try
-        duejjue()
+        adbt()
     End Sub
 
     Private Sub Butsave_Click(sender As Object, e As EventArgs) Handles Butsave.Click
@@ -359,7 +359,7 @@ Partial Public Class Form1
         Grid2.ActiveCell.Text = My.Computer.Clipboard.GetText
     End Sub
 
-    Private Sub Radisg_CheckedChanged(sender As Object, e As EventArgs) Handles Radxm.CheckedChanged, Radzw.CheckedChanged
+    Private Sub Radxm_CheckedChanged(sender As Object, e As EventArgs) Handles Radxm.CheckedChanged, Radzw.CheckedChanged
 
     End Sub
 
