@@ -560,7 +560,7 @@ Partial Public Class Form1
             .Rows = 1
             .AutoRedraw = False
             For en As Integer = bha.GetLowerBound(0) To bha.GetUpperBound(0)
-                .AddItem(bha(en) + Chr(9) + zwa(en), True)
+                .AddItem(bha(en) + vbTab + zwa(en), True)
                 ' The sum of all rows' seat counts sets how many seat numbers Chegzw gets.
                 bhs = bhs + zwa(en)
             Next

@@ -107,15 +107,15 @@ Partial Public Class Form1
     ''' <summary>
     ''' w and h are Integer, so any width or height computed from them is truncated to whole units.
     ''' </summary>
-    Private w As Integer = 43
-    Private h As Integer = 26
+    Private w As Integer = mrw
+    Private h As Integer = mrh
     ''' <summary>
     ''' Starts at 3 and has no mr copy, unlike w and h.
     ''' </summary>
     Private jg As Integer = 3
-    Private bth As Single = 80
-    Private bt1h As Single = 80
-    Private bttozs As Single = 60
+    Private bth As Single = mrbth
+    Private bt1h As Single = mrbt1h
+    Private bttozs As Single = mrbttozs
     ''' <summary>
     ''' The array is declared without bounds, so it is Nothing until it is given a size. It has to
     ''' be sized before any element is read or written.

@@ -114,13 +114,13 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Butabout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butabout.Click
-        MsgBox("开会排座" & Chr(13) & Chr(10) & lxfs)
+        MsgBox("开会排座" & vbCrLf & lxfs)
     End Sub
 
     Private Sub Buthelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buthelp.Click
-        MsgBox("1. 出席人员：选择已有出席列表或添加人员，设置座数后保存出席；" & Chr(13) & Chr(10) & _
-               "2. 会场：新建或选择会场，设置排数、座数和空座后保存会场；" & Chr(13) & Chr(10) & _
-               "3. 设置：调整字体、标题和座位大小；" & Chr(13) & Chr(10) & _
+        MsgBox("1. 出席人员：选择已有出席列表或添加人员，设置座数后保存出席；" & vbCrLf & _
+               "2. 会场：新建或选择会场，设置排数、座数和空座后保存会场；" & vbCrLf & _
+               "3. 设置：调整字体、标题和座位大小；" & vbCrLf & _
                "4. 点击安排入座，预览并打印；勾选生成Excel可另存为Excel。")
     End Sub
 

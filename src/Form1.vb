@@ -49,7 +49,7 @@ Partial Public Class Form1
         ' Row 0 and column 0 get zero size so only the 5 × 18 seat cells show.
         Grid1.Column(0).Width = 0
         Grid1.Row(0).Height = 0
-        Grid1.DefaultRowHeight = 40
+        Grid1.DefaultRowHeight = ah
         Dim rc As Integer
         For rc = 1 To Grid1.Cols - 1
             Grid1.Column(rc).Width = cw
@@ -67,7 +67,7 @@ Partial Public Class Form1
                 ' the text.
                 io = io + 1
                 Grid1.Cell(ro, co).WrapText = True
-                Grid1.Cell(ro, co).Text = io & Chr(13) & Chr(10) & "AAA"
+                Grid1.Cell(ro, co).Text = io & vbCrLf & "AAA"
 
             Next
         Next
@@ -279,7 +279,7 @@ Partial Public Class Form1
         Dim ts As String = ""
         Dim sy As Integer = 0
         If st < 0 Then Exit Sub
-        tx = "当前[" & Checx.SelectedItem.ToString & "]序号是：" & st + 1 & " 你想将移动到第：" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "请在下面输入[1-" & Checx.Items.Count & "]之间的数字"
+        tx = "当前[" & Checx.SelectedItem.ToString & "]序号是：" & st + 1 & " 你想将移动到第：" & vbCrLf & vbCrLf & "请在下面输入[1-" & Checx.Items.Count & "]之间的数字"
         ts = InputBox(tx, "请输入")
         If ts = "" Then Exit Sub
         ' Val reads only the leading number, so text like "abc" becomes 0 and is rejected by the

@@ -340,7 +340,7 @@ Namespace FlexCell
 
         Public Sub AddItem(text As String, redraw As Boolean)
             Rows += 1
-            Dim p() As String = text.Split(Chr(9))
+            Dim p() As String = text.Split(ControlChars.Tab)
             For i As Integer = 0 To Math.Min(p.Length, Cols - 1) - 1
                 rws(Rows - 1).cells(i + 1).Text = p(i)
             Next
