@@ -500,7 +500,7 @@ Partial Public Class Form1
                     MsgBox("保存中已有会场名：" & hcname)
                 End If
             Catch ex As Exception
-                MsgBox(ex.Message.ToString)
+                MsgBox(ex.Message)
 
             End Try
 

@@ -799,7 +799,6 @@ Partial Public Class Form1
 
                 Dim rqrysj As RectangleF = New RectangleF(yhbz, ytgd, w, h)
                 Dim rkssj As RectangleF = New RectangleF(yhbz + (w - sfkssj.Width), ytgd, w, h)
-                Dim rqrz = New RectangleF(yhbz + (w - sfqzdm.Width), ytgd, w, h)
                 Dim rcw As RectangleF = New RectangleF(yhbz + (w - sfcw.Width) / 2, yh, sfcw.Width, sfcw.Height)
                 Dim rxws As RectangleF = New RectangleF(yhbz + (w - sfxwh.Width) / 2, ytgd - 5 - sfxwh.Height / 2, sfxwh.Width, sfxwh.Height)
                 If Chezh.Checked Then

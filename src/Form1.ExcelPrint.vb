@@ -23,21 +23,17 @@ Partial Public Class Form1
         xlSheet = xlBook.Worksheets(1) '第一个sheet
 
 
-        Dim i As Integer, cc As String, sei As Integer, sej As Integer, eei As Integer, eej As Integer, shet As String
+        Dim i As Integer, sei As Integer, sej As Integer, eei As Integer, eej As Integer
         Dim ro() As DataRow, ko As Integer, lo As Integer
-        Dim usermm As DataTable
-        shet = ""
-        cc = "rw asc,cw asc "
         ' Seats are written sorted by rw, then cw.
-        ro = exdata.Select(shet, cc)
-        usermm = New DataTable
+        ro = exdata.Select("", "rw asc,cw asc ")
         ko = -1 : lo = 99999
         eei = -1 : eej = 99999
         Dim spp As Integer, BG As Process
         spp = Grid3.Cell(2, 2).Text
         './.取会场座次表的行列
         Try
-            Dim se, seb As Integer, si1, si2 As Integer
+            Dim si1, si2 As Integer
             For i = 0 To ro.Length - 1
                 si1 = ro(i).Item(2)
                 si2 = ro(i).Item(3)
@@ -48,8 +44,7 @@ Partial Public Class Form1
                 End If
                 ' Sheet rows 1 and 2 are kept for the titles and sheet column 1 for row labels, so
                 ' seat (r, c) goes to cell (r + 2, c + 1).
-                sei = si1 + 2 : se = si1 + 2 : sej = si2 + 1
-                seb = si1 + 2
+                sei = si1 + 2 : sej = si2 + 1
                 xlSheet.Cells(si1 + 2, si2 + 1).Value = ro(i).Item(1).ToString
                 ' ko and lo track the widest and narrowest sheet column used, and eei and eej the
                 ' last and first seat row. The first seat replaces the -1 and 99999 seeds. These
@@ -136,20 +131,15 @@ Partial Public Class Form1
         Else
             xlsName = SaveFileDialog1.FileName
         End If
-        Dim i As Integer, cc As String, shet As String
+        Dim i As Integer
         Dim ro() As DataRow, ko As Integer, lo As Integer
-        Dim usermm As DataTable
-        Dim i1, i2, i3, i4 As Integer
-        Dim j, k, j1, ch As Integer
+        Dim i2, i3, i4 As Integer
+        Dim j, k, ch As Integer
         Dim sde As Integer
         ch = hccc.GetUpperBound(0)
-        shet = ""
-        cc = "rw asc,cw asc "
-        ro = exdata.Select(shet, cc)
-        usermm = New DataTable
+        ro = exdata.Select("", "rw asc,cw asc ")
         ko = -1 : lo = 99999
         i3 = -1 : i4 = 99999
-        i1 = Grid3.Cell(2, 2).Text
         './设置行列至grid,为打印
         i2 = -1
         For i = 0 To ch
@@ -164,7 +154,7 @@ Partial Public Class Form1
         ' Redraw stays off during the bulk edits and is switched back on before export.
         Grid4.AutoRedraw = False
         Try
-            Dim si1, si2 As Integer, si1b As Integer
+            Dim si1, si2 As Integer
             Dim rng As FlexCell.Range
             For i = 0 To ro.Length - 1
                 si1 = ro(i).Item(2)
@@ -172,8 +162,7 @@ Partial Public Class Form1
                 If Radileft.Checked = False Then '从右起算  
                     si2 = hccc(si1, 1) - ro(i).Item(3) + 1            '行列开始
                 End If
-                j = si1 + 2 : j1 = si1 + 2 : k = si2 + 1
-                si1b = si1 + 2
+                j = si1 + 2 : k = si2 + 1
                 Grid4.Cell(si1 + 2, si2 + 1).Text = ro(i).Item(1).ToString
                 If k > ko Then : ko = k : End If
                 If k < lo Then : lo = k : End If
@@ -420,11 +409,9 @@ Partial Public Class Form1
 
         '选择字体.
         FD1.Font = fm : FD1.ShowColor = True
-        Dim sub0 As System.Windows.Forms.DialogResult
-        sub0 = FD1.ShowDialog
-        If sub0 = Windows.Forms.DialogResult.OK Then
+        If FD1.ShowDialog = Windows.Forms.DialogResult.OK Then
             fm = FD1.Font
-            Labxx1.Text = "[" & fm.Name.ToString & "] [" & fm.Size.ToString & "] [" & FD1.Color.Name & "]"
+            Labxx1.Text = "[" & fm.Name & "] [" & fm.Size.ToString & "] [" & FD1.Color.Name & "]"
             Labxx1.Font = fm : Labxx1.ForeColor = FD1.Color
 
             ' The chosen colour is kept only in brush b, while fm holds the font alone.
@@ -436,11 +423,9 @@ Partial Public Class Form1
     Private Sub Butrz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butrz.Click
         '选择字体.
         FD1.Font = fhx : FD1.ShowColor = True
-        Dim sub0 As System.Windows.Forms.DialogResult
-        sub0 = FD1.ShowDialog
-        If sub0 = Windows.Forms.DialogResult.OK Then
+        If FD1.ShowDialog = Windows.Forms.DialogResult.OK Then
             fhx = FD1.Font
-            Labxx2.Text = "[" & fhx.Name.ToString & "] [" & fhx.Size.ToString & "] [" & FD1.Color.Name & "]"
+            Labxx2.Text = "[" & fhx.Name & "] [" & fhx.Size.ToString & "] [" & FD1.Color.Name & "]"
             Labxx2.Font = fhx : Labxx2.ForeColor = FD1.Color
             ' The colour for this font goes into b1, separate from fhx.
             b1 = New SolidBrush(FD1.Color)
@@ -450,11 +435,9 @@ Partial Public Class Form1
     Private Sub Butzh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butzh.Click
         '选择字体.
         FD1.Font = fh : FD1.ShowColor = True
-        Dim sub0 As System.Windows.Forms.DialogResult
-        sub0 = FD1.ShowDialog
-        If sub0 = Windows.Forms.DialogResult.OK Then
+        If FD1.ShowDialog = Windows.Forms.DialogResult.OK Then
             fh = FD1.Font
-            Labxx3.Text = "[" & fh.Name.ToString & "] [" & fh.Size.ToString & "] [" & FD1.Color.Name & "]"
+            Labxx3.Text = "[" & fh.Name & "] [" & fh.Size.ToString & "] [" & FD1.Color.Name & "]"
             Labxx3.Font = fh : Labxx3.ForeColor = FD1.Color
             b2 = New SolidBrush(FD1.Color)
         End If
@@ -464,16 +447,16 @@ Partial Public Class Form1
         ' admrset runs first so the boxes and labels below show the restored values.
         admrset()
         Texh.Text = h : Texw.Text = w
-        Labxx1.Text = "[" & fm.Name.ToString & "] [" & fm.Size.ToString & "] [" & b.Color.Name & "]"
+        Labxx1.Text = "[" & fm.Name & "] [" & fm.Size.ToString & "] [" & b.Color.Name & "]"
         Labxx1.Font = fm : Labxx1.ForeColor = b.Color
-        Labxx2.Text = "[" & fhx.Name.ToString & "] [" & fhx.Size.ToString & "] [" & b1.Color.Name & "]"
+        Labxx2.Text = "[" & fhx.Name & "] [" & fhx.Size.ToString & "] [" & b1.Color.Name & "]"
         Labxx2.Font = fhx : Labxx2.ForeColor = b1.Color
-        Labxx3.Text = "[" & fh.Name.ToString & "] [" & fh.Size.ToString & "] [" & b2.Color.Name & "]"
+        Labxx3.Text = "[" & fh.Name & "] [" & fh.Size.ToString & "] [" & b2.Color.Name & "]"
         Labxx3.Font = fh : Labxx3.ForeColor = b2.Color
 
-        Labtxx.Text = "[" & fbti.Name.ToString & " ] [" & fbti.Size.ToString & "] [" & bbti.Color.Name & "]"
+        Labtxx.Text = "[" & fbti.Name & " ] [" & fbti.Size.ToString & "] [" & bbti.Color.Name & "]"
         Labtxx.Font = fbti : Labtxx.ForeColor = bbti.Color
-        Labtxx1.Text = "[" & fbti1.Name.ToString & " ] [" & fbti1.Size.ToString & "] [" & bbti1.Color.Name & "]"
+        Labtxx1.Text = "[" & fbti1.Name & " ] [" & fbti1.Size.ToString & "] [" & bbti1.Color.Name & "]"
         Labtxx1.Font = fbti1 : Labtxx1.ForeColor = bbti1.Color
 
         Texju1.Text = bth

@@ -89,7 +89,7 @@ Partial Public Class Form1
     Private mrbt1h As Single = 80
     Private mrbttozs As Single = 60
     ''正常使用函数变量
-    Private mypen As New Pen(Brushes.Black, (1))
+    Private mypen As New Pen(Brushes.Black, 1)
     ''' <summary>
     ''' Starts equal to mrfh, and fhx starts equal to mrfhx. These are the working copies used while
     ''' drawing.

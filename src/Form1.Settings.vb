@@ -42,7 +42,7 @@ Partial Public Class Form1
         FD1.Font = f : FD1.Color = br.Color : FD1.ShowColor = True
         If FD1.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
         f = FD1.Font : br = New SolidBrush(FD1.Color)
-        lab.Text = "[" & f.Name.ToString & " ] [" & f.Size.ToString & "] [" & FD1.Color.Name & "]"
+        lab.Text = "[" & f.Name & " ] [" & f.Size.ToString & "] [" & FD1.Color.Name & "]"
         lab.Font = f : lab.ForeColor = FD1.Color
         adbt()
     End Sub
