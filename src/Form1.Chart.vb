@@ -752,20 +752,20 @@ Partial Public Class Form1
                 qzdm = m.ToString
 
 
-                Dim stringFormat4 = New StringFormat(StringFormatFlags.NoClip)
-                stringFormat4.Alignment = StringAlignment.Center
-                stringFormat4.LineAlignment = StringAlignment.Center
+                Dim centerFormat = New StringFormat(StringFormatFlags.NoClip)
+                centerFormat.Alignment = StringAlignment.Center
+                centerFormat.LineAlignment = StringAlignment.Center
 
                 Dim sfkssj As SizeF = e.Graphics.MeasureString(qry, fh)
                 Dim sfqzdm As SizeF = e.Graphics.MeasureString(qzdm, fh)
-                Dim sfcw As SizeF = e.Graphics.MeasureString(cw, fm, w, stringFormat4)
+                Dim sfcw As SizeF = e.Graphics.MeasureString(cw, fm, w, centerFormat)
                 If Cheztatuo.Checked Then
                     If sfcw.Height > h Then
                         fm = New Font(fm0.Name, fm0.Size - 1)
-                        sfcw = e.Graphics.MeasureString(cw, fm, w, stringFormat4)
+                        sfcw = e.Graphics.MeasureString(cw, fm, w, centerFormat)
                         If sfcw.Height > h Then
                             fm.Dispose() : fm = New Font(fm0.Name, fm0.Size - 2)
-                            sfcw = e.Graphics.MeasureString(cw, fm, w, stringFormat4)
+                            sfcw = e.Graphics.MeasureString(cw, fm, w, centerFormat)
                         End If
                     End If
                 End If
@@ -809,7 +809,7 @@ Partial Public Class Form1
                 End If
 
                 e.Graphics.DrawRectangle(mypen, rc)
-                e.Graphics.DrawString(cw, fm, b, rcw, stringFormat4)
+                e.Graphics.DrawString(cw, fm, b, rcw, centerFormat)
                 If Chelh.Checked Then
                     ' The seat-number labels are drawn only above the first row, 5 units above its
                     ' boxes.
@@ -823,7 +823,7 @@ Partial Public Class Form1
                     ctg = yhbz
                 End If
 
-                stringFormat4.Dispose()
+                centerFormat.Dispose()
                 If fm IsNot fm0 Then fm.Dispose()
                 fm = fm0
 
