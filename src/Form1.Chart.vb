@@ -149,8 +149,8 @@ Partial Public Class Form1
         ' The export table is rebuilt on every page, and only the second chart adds rows to it.
         exdata.Clear()
 
-        jg = System.Convert.ToInt32(nudjg.Value)
-        nzdw = System.Convert.ToInt32(nudzdw.Value)
+        jg = nudjg.Value
+        nzdw = nudzdw.Value
 
         PageSetupDialog1.PageSettings = PrintDocument1.DefaultPageSettings
 
